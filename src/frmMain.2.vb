@@ -1,0 +1,12 @@
+Imports rrice.controls
+Imports Resco.Controls
+
+Partial Public Class frmMain
+    Inherits System.Windows.Forms.Form
+
+#Region " Windows Form Designer generated code "
+
+#End Region
+
+
+End Class
