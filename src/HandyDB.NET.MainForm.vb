@@ -61,6 +61,15 @@ Partial Public Class frmMain
         End While
         Me.CloseSplash()
     End Sub
+    ''' <summary>
+    ''' Closes the splash on its own thread, and lets OnPaint and OnPaintBackground draw the form
+    ''' again.
+    ''' </summary>
+    Public Sub CloseSplash()
+        If splash Is Nothing Then Exit Sub
+        splash.Invoke(New MethodInvoker(AddressOf splash.Close))
+        splash = Nothing
+    End Sub
     Protected Overrides Sub OnClosing(ByVal e As System.ComponentModel.CancelEventArgs)
         Me.CloseSplash()
         MyBase.OnClosing(e)

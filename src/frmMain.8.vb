@@ -640,6 +640,13 @@ Partial Public Class frmMain
 
 #Region "Clases auxiliares"
 
+    ''' <summary>
+    ''' The user the program runs for, shown on the About panel once registered.
+    ''' </summary>
+    Public Class Owner
+        Public Name As String = Environment.UserName
+    End Class
+
 #End Region
 
     Private Sub lstProperties_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lstProperties.SelectedIndexChanged
