@@ -363,7 +363,7 @@ Partial Public Class frmMain
             ' 'Cell is outside data table; just stay put
         ElseIf IsRegistered = False Then
             ' Any position of 6 or more is pulled back to grid row 4, the fifth row counted from
-            ' zero. The message is shown before the move.
+            ' zero, which is record position 5. The message is shown before the move.
             If rsActiveTable.AbsolutePosition >= 6 Then
                 SharewareMsg()
                 'limits the shareware version to 5 records of table
@@ -371,8 +371,8 @@ Partial Public Class frmMain
                     ' Errors while pulling back are ignored, which leaves the grid where it was.
                     rsActiveTable.Move(4, InTheHand.AdoceNet.Bookmarks.Beginning)
                     DataGrid.CurrentRowIndex = 4
-                    rsActiveTable.AbsolutePosition = DataGrid.CurrentRowIndex
-                    DataGrid.Select(rsActiveTable.AbsolutePosition)
+                    rsActiveTable.AbsolutePosition = DataGrid.CurrentRowIndex + 1
+                    DataGrid.Select(DataGrid.CurrentRowIndex)
 
                 Catch ex As Exception
 
@@ -380,8 +380,8 @@ Partial Public Class frmMain
             Else
                 'Cell can be positioned here; mark record current
                 Try
-                    rsActiveTable.AbsolutePosition = DataGrid.CurrentRowIndex
-                    DataGrid.Select(rsActiveTable.AbsolutePosition)
+                    rsActiveTable.AbsolutePosition = DataGrid.CurrentRowIndex + 1
+                    DataGrid.Select(DataGrid.CurrentRowIndex)
                 Catch ex As SystemException
                     ' When the sync fails, the grid goes back to row 0, and that row is paired
                     ' with record position 1.
@@ -395,8 +395,8 @@ Partial Public Class frmMain
         Else
             'Cell can be positioned here; mark record current
             Try
-                rsActiveTable.AbsolutePosition = DataGrid.CurrentRowIndex
-                DataGrid.Select(rsActiveTable.AbsolutePosition)
+                rsActiveTable.AbsolutePosition = DataGrid.CurrentRowIndex + 1
+                DataGrid.Select(DataGrid.CurrentRowIndex)
             Catch ex As SystemException
                 DataGrid.CurrentRowIndex = 0
                 rsActiveTable.AbsolutePosition = DataGrid.CurrentRowIndex + 1
@@ -719,6 +719,7 @@ Public Class clsHelp
     Public Declare Function GetLastError Lib "CoreDll.dll" Alias "GetLastError" () As Integer
     Public Declare Function CloseHandle Lib "CoreDll.dll" Alias "CloseHandle" (ByVal Handle As IntPtr) As Integer
 
+    <System.Runtime.InteropServices.StructLayout(System.Runtime.InteropServices.LayoutKind.Sequential)> _
     Public Class ProcessInfo
         Public hProcess As IntPtr
         Public hThread As IntPtr

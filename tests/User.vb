@@ -1,0 +1,126 @@
+Imports System.Reflection
+
+''' <summary>
+''' Runs frmMain as Sub Main builds it and works it as a user does: clicks its controls and
+''' answers its modal message boxes and dialogs, in the order given to Answer.
+''' </summary>
+Public Class User
+    Implements IDisposable
+
+    Public Const SettingsFile As String = "/HDBSetting.cdb"
+    Private Const Hidden As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic
+
+    Public ReadOnly Form As HandyDBNET.frmMain
+    ''' <summary>The text of every message box shown, in order.</summary>
+    Public ReadOnly Messages As New List(Of String)
+    Private ReadOnly answers As New Queue(Of Object)
+    Private WithEvents watcher As New Timer()
+
+    ''' <summary>Starts the program; with newSettings, on a machine with no settings database.</summary>
+    Public Sub New(Optional ByVal newSettings As Boolean = False)
+        If newSettings Then File.Delete(SettingsFile)
+        watcher.Interval = 100
+        watcher.Start()
+        Form = New HandyDBNET.frmMain()
+        Form.Show()
+        Application.DoEvents()
+    End Sub
+
+    ''' <summary>
+    ''' The answers to give, in order: a DialogResult presses that button of a message box (OK
+    ''' when none is queued), a String is typed into a file dialog or the registration form, a
+    ''' Color is picked in the colour dialog.
+    ''' </summary>
+    Public Sub Answer(ByVal ParamArray given() As Object)
+        For Each one In given
+            answers.Enqueue(one)
+        Next
+    End Sub
+
+    Public Sub Click(ByVal target As Control)
+        Raise(target, "OnClick", EventArgs.Empty)
+    End Sub
+
+    Public Sub Click(ByVal target As MenuItem)
+        target.PerformClick()
+        Application.DoEvents()
+    End Sub
+
+    ''' <summary>Calls a control's protected On... method, as the user's action would.</summary>
+    Public Sub Raise(ByVal target As Control, ByVal onEvent As String, ByVal e As EventArgs)
+        Dim method = target.GetType().GetMethod(onEvent, Hidden Or BindingFlags.Public, Nothing, New Type() {e.GetType()}, Nothing)
+        If method Is Nothing Then method = target.GetType().GetMethod(onEvent, Hidden)
+        method.Invoke(target, New Object() {e})
+        Application.DoEvents()
+    End Sub
+
+    ''' <summary>Selects and focuses one entry of a list, as a tap does.</summary>
+    Public Sub SelectItem(ByVal list As ListView, ByVal text As String)
+        For Each entry As ListViewItem In list.Items
+            entry.Selected = (entry.Text = text)
+            If entry.Selected Then entry.Focused = True
+        Next
+        Application.DoEvents()
+    End Sub
+
+    Private Function NextAnswer() As Object
+        If answers.Count = 0 Then Return Nothing
+        Return answers.Dequeue()
+    End Function
+
+    Private Sub watcher_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles watcher.Tick
+        For Each shown As Form In New ArrayList(Application.OpenForms)
+            Dim buttons = shown.GetType().GetField("buttons", Hidden)
+            Dim owner = shown.GetType().GetField("owner", Hidden)
+            If buttons IsNot Nothing Then
+                Messages.Add(shown.GetType().GetField("msgbox_text", Hidden).GetValue(shown))
+                Dim wanted As String = If(answers.Count > 0 AndAlso TypeOf answers.Peek() Is DialogResult, NextAnswer().ToString(), "OK")
+                For Each button As Button In buttons.GetValue(shown)
+                    If button IsNot Nothing AndAlso button.Text = wanted Then button.PerformClick()
+                Next
+            ElseIf owner IsNot Nothing Then
+                Dim dialog = owner.GetValue(shown)
+                Dim given = NextAnswer()
+                If TypeOf dialog Is FileDialog Then
+                    Field(Of ComboBox)(dialog, "fileNameComboBox").Text = given
+                    Field(Of Button)(dialog, "openSaveButton").PerformClick()
+                ElseIf TypeOf dialog Is ColorDialog Then
+                    Field(Of Panel)(dialog, "selectedColorPanel").BackColor = given
+                    Field(Of Button)(dialog, "okButton").PerformClick()
+                End If
+            ElseIf TypeOf shown Is InTheHand.Windows.Forms.RegistrationForm Then
+                For Each box In shown.Controls.OfType(Of TextBox)()
+                    box.Text = NextAnswer()
+                Next
+                CType(shown.AcceptButton, Button).PerformClick()
+            End If
+        Next
+    End Sub
+
+    Private Shared Function Field(Of T)(ByVal owner As Object, ByVal name As String) As T
+        Return owner.GetType().BaseType.GetField(name, Hidden).GetValue(owner)
+    End Function
+
+    ''' <summary>The rows a query gives on a database file, read with the same SQLite package.</summary>
+    Public Shared Function Rows(ByVal path As String, ByVal sql As String) As List(Of Object())
+        Dim found As New List(Of Object())
+        Using connection As New Mono.Data.Sqlite.SqliteConnection("Data Source=" & path)
+            connection.Open()
+            Using reader = New Mono.Data.Sqlite.SqliteCommand(sql, connection).ExecuteReader()
+                While reader.Read()
+                    Dim values(reader.FieldCount - 1) As Object
+                    reader.GetValues(values)
+                    found.Add(values)
+                End While
+            End Using
+        End Using
+        Return found
+    End Function
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        watcher.Dispose()
+        Form.Dispose()
+        Application.DoEvents()
+    End Sub
+
+End Class
