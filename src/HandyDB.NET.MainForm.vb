@@ -330,6 +330,8 @@ Partial Public Class frmMain
 
 
     Private Sub frmMain_Closing(ByVal sender As System.Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles Me.Closing
+        ' Application.Exit raises Closing again under Mono, so this handler runs only once.
+        RemoveHandler Me.Closing, AddressOf frmMain_Closing
         Application.Exit()
     End Sub
 

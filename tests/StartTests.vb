@@ -4,12 +4,12 @@ Public Class StartTests
 
     <Fact>
     Public Sub FirstStartCreatesTheSettingsDatabase()
-        Using user As New User(newSettings:=True)
-            Assert.Contains("Default Database created with success!", user.Messages)
+        Using app As New User(newSettings:=True)
+            Assert.Contains("Default Database created with success!", app.Messages)
             Dim tables = User.Rows(User.SettingsFile, "SELECT name FROM sqlite_master WHERE type = 'table' ORDER BY name")
             Assert.Equal(New Object() {"FormCtl", "Forms"}, tables.Select(Function(row) row(0)).ToArray())
             Assert.Single(User.Rows(User.SettingsFile, "SELECT name FROM sqlite_master WHERE name = 'FFQFIndex'"))
-            Assert.True(user.Form.Visible)
+            Assert.True(app.Form.Visible)
         End Using
     End Sub
 

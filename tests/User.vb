@@ -101,6 +101,40 @@ Public Class User
         Return owner.GetType().BaseType.GetField(name, Hidden).GetValue(owner)
     End Function
 
+    ''' <summary>A new database file holding what the statements make, for the program to open.</summary>
+    Public Shared Function Database(ByVal ParamArray statements() As String) As String
+        Dim path = NewFileName()
+        Using connection As New Mono.Data.Sqlite.SqliteConnection("Data Source=" & path)
+            connection.Open()
+            For Each statement In statements
+                Call New Mono.Data.Sqlite.SqliteCommand(statement, connection).ExecuteNonQuery()
+            Next
+        End Using
+        Return path
+    End Function
+
+    ''' <summary>A database file name that is not taken yet.</summary>
+    Public Shared Function NewFileName() As String
+        Return System.IO.Path.Combine(System.IO.Path.GetTempPath(), Guid.NewGuid().ToString("N") & ".cdb")
+    End Function
+
+    ''' <summary>File &gt; Database &gt; Open on the given file.</summary>
+    Public Sub OpenDatabase(ByVal path As String)
+        Answer(path)
+        Click(Form.MenuItem9)
+    End Sub
+
+    ''' <summary>Opens a table's records from the table list.</summary>
+    Public Sub OpenTable(ByVal name As String)
+        SelectItem(Form.lstTables, name)
+        Click(Form.PictureBox4)
+    End Sub
+
+    ''' <summary>The names in a list view, in order.</summary>
+    Public Shared Function Names(ByVal list As ListView) As String()
+        Return list.Items.Cast(Of ListViewItem)().Select(Function(entry) entry.Text).ToArray()
+    End Function
+
     ''' <summary>The rows a query gives on a database file, read with the same SQLite package.</summary>
     Public Shared Function Rows(ByVal path As String, ByVal sql As String) As List(Of Object())
         Dim found As New List(Of Object())
