@@ -15,7 +15,7 @@ Partial Public Class frmMain
         rsForms = New Recordset
         ' Doubling single quotes keeps the name inside the SQL string literal, so Parts'List
         ' becomes 'Parts''List'.
-        sqlstr = "SELECT * FROM Forms WHERE FormName = '" & Replace(frmName, "'", "''") & "'"
+        sqlstr = "SELECT * FROM Forms WHERE FormName = '" & Replace(frmName, "'", "''") & "' AND DBName = '" & Replace(gcDBName, "'", "''") & "'"
         rsForms.Open(sqlstr, dbCONN, LockType.adLockOptimistic)
 
         Cursor.Current = Cursors.WaitCursor
@@ -64,7 +64,7 @@ Partial Public Class frmMain
         rsFormCtl = New Recordset
         ' Rows come back in FldNum order. That order drives the preview layout, the cboFields list
         ' and the index math in DVForm_ItemChanged.
-        sqlstr = "SELECT * FROM FormCtl WHERE FormName = '" & Replace(frmName, "'", "''") & "'" & " ORDER BY FldNum ASC"
+        sqlstr = "SELECT * FROM FormCtl WHERE FormName = '" & Replace(frmName, "'", "''") & "' AND DBName = '" & Replace(gcDBName, "'", "''") & "'" & " ORDER BY FldNum ASC"
         rsFormCtl.Open(sqlstr, dbCONN, LockType.adLockOptimistic)
 
         DisableEvents = True

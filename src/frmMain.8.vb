@@ -303,9 +303,9 @@ Partial Public Class frmMain
 #Region "About Form"
     Private Sub mnuAbout_Click(ByVal sender As System.Object, _
         ByVal e As System.EventArgs) Handles mnuAbout.Click
-        ' While the About frame is shown, Register and the first main menu are disabled.
-        ' btnCloseAbout_Click enables them again.
-        btnRegister.Enabled = False
+        ' While the About frame is shown, Register is enabled and the first main menu disabled.
+        ' btnCloseAbout_Click enables the menu again.
+        btnRegister.Enabled = True
         FrameCenter(FraAbout)
         MainMenu1.MenuItems(0).Enabled = False
 

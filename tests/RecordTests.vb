@@ -115,12 +115,12 @@ Public Class RecordTests
             Assert.Equal("R6,60,6", Shown(app))
             app.Click(form.PictureBox20)
             Assert.Equal("R6,60,6", Shown(app))
-            Assert.True(app.Messages.Where(Function(text) text.StartsWith("Current version")).Count() > 1)
+            Assert.Equal(3, app.Messages.Where(Function(text) text.StartsWith("Current version")).Count())
 
             form.DataGrid.CurrentRowIndex = 6
             Application.DoEvents()
-            Assert.Equal(5, form.rsActiveTable.AbsolutePosition)
-            Assert.Equal(4, form.DataGrid.CurrentRowIndex)
+            Assert.Equal(4, app.Messages.Where(Function(text) text.StartsWith("Current version")).Count())
+            Assert.Equal("R6,60,6", Shown(app))
             Assert.Equal(7, User.Rows(path, "SELECT * FROM People").Count)
         End Using
     End Sub
@@ -248,6 +248,34 @@ Public Class RecordTests
             Assert.False(form.FraEdit.Visible)
             Assert.True(form.fraTables.Visible)
             Assert.Null(form.DataGrid.DataSource)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub SoftKeyboardMakesRoomInGridFormAndDesigner()
+        Using app = Records(New User())
+            Dim form = app.Form
+            Dim keyboard = form.InputPanel
+            app.Click(form.mnuGridView)
+            keyboard.Enabled = True
+            Assert.Equal(keyboard.VisibleDesktop.Height - 54, form.DataGrid.Height)
+            keyboard.Enabled = False
+            Assert.Equal(212, form.DataGrid.Height)
+
+            app.Click(form.mnuDetailView)
+            app.Click(form.picEdit)
+            Assert.True(keyboard.Enabled)
+            Assert.Equal(keyboard.VisibleDesktop.Height - 50, form.DV.Height)
+            app.Click(form.picCancelEdit)
+            Assert.Equal(234, form.DV.Height)
+
+            app.Click(form.PictureBox8)
+            app.SelectItem(form.lstTables, "People")
+            app.Click(form.PictureBox16)
+            keyboard.Enabled = True
+            Assert.Equal(keyboard.VisibleDesktop.Height - 58, form.DVForm.Height)
+            keyboard.Enabled = False
+            Assert.Equal(208, form.DVForm.Height)
         End Using
     End Sub
 

@@ -69,32 +69,42 @@ Public Class User
     End Function
 
     Private Sub watcher_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles watcher.Tick
-        For Each shown As Form In New ArrayList(Application.OpenForms)
-            Dim buttons = shown.GetType().GetField("buttons", Hidden)
-            Dim owner = shown.GetType().GetField("owner", Hidden)
-            If buttons IsNot Nothing Then
-                Messages.Add(shown.GetType().GetField("msgbox_text", Hidden).GetValue(shown))
-                Dim wanted As String = If(answers.Count > 0 AndAlso TypeOf answers.Peek() Is DialogResult, NextAnswer().ToString(), "OK")
-                For Each button As Button In buttons.GetValue(shown)
-                    If button IsNot Nothing AndAlso button.Text = wanted Then button.PerformClick()
-                Next
-            ElseIf owner IsNot Nothing Then
-                Dim dialog = owner.GetValue(shown)
-                Dim given = NextAnswer()
-                If TypeOf dialog Is FileDialog Then
-                    Field(Of ComboBox)(dialog, "fileNameComboBox").Text = given
-                    Field(Of Button)(dialog, "openSaveButton").PerformClick()
-                ElseIf TypeOf dialog Is ColorDialog Then
-                    Field(Of Panel)(dialog, "selectedColorPanel").BackColor = given
-                    Field(Of Button)(dialog, "okButton").PerformClick()
-                End If
-            ElseIf TypeOf shown Is InTheHand.Windows.Forms.RegistrationForm Then
-                For Each box In shown.Controls.OfType(Of TextBox)()
-                    box.Text = NextAnswer()
-                Next
-                CType(shown.AcceptButton, Button).PerformClick()
+        ' Only the last form opened, the modal one on top, is answered. The answer is posted, so
+        ' that a dialog it opens in turn is answered too.
+        If Application.OpenForms.Count = 0 Then Exit Sub
+        Dim shown = Application.OpenForms(Application.OpenForms.Count - 1)
+        If shown IsNot Form AndAlso Not TypeOf shown Is HandyDBNET.SplashForm Then
+            watcher.Stop()
+            shown.BeginInvoke(New Action(Of Form)(AddressOf Reply), shown)
+        End If
+    End Sub
+
+    Private Sub Reply(ByVal shown As Form)
+        watcher.Start()
+        Dim buttons = shown.GetType().GetField("buttons", Hidden)
+        Dim owner = shown.GetType().GetField("owner", Hidden)
+        If buttons IsNot Nothing Then
+            Messages.Add(shown.GetType().GetField("msgbox_text", Hidden).GetValue(shown))
+            Dim wanted As String = If(answers.Count > 0 AndAlso TypeOf answers.Peek() Is DialogResult, NextAnswer().ToString(), "OK")
+            For Each button As Button In buttons.GetValue(shown)
+                If button IsNot Nothing AndAlso button.Text = wanted Then button.PerformClick()
+            Next
+        ElseIf owner IsNot Nothing Then
+            Dim dialog = owner.GetValue(shown)
+            Dim given = NextAnswer()
+            If TypeOf dialog Is FileDialog Then
+                Field(Of ComboBox)(dialog, "fileNameComboBox").Text = given
+                Field(Of Button)(dialog, "openSaveButton").PerformClick()
+            ElseIf TypeOf dialog Is ColorDialog Then
+                Field(Of Panel)(dialog, "selectedColorPanel").BackColor = given
+                Field(Of Button)(dialog, "okButton").PerformClick()
             End If
-        Next
+        ElseIf TypeOf shown Is InTheHand.Windows.Forms.RegistrationForm Then
+            For Each box In shown.Controls.OfType(Of TextBox)()
+                box.Text = NextAnswer()
+            Next
+            CType(shown.AcceptButton, Button).PerformClick()
+        End If
     End Sub
 
     Private Shared Function Field(Of T)(ByVal owner As Object, ByVal name As String) As T
@@ -129,6 +139,12 @@ Public Class User
         SelectItem(Form.lstTables, name)
         Click(Form.PictureBox4)
     End Sub
+
+    ''' <summary>The control that shows the value of a record form's item.</summary>
+    Public Shared Function Editor(ByVal view As Resco.Controls.DetailView, ByVal name As String) As Control
+        Dim item = view.Items(name)
+        Return view.Controls.Cast(Of Control)().First(Function(shown) shown.Tag Is item AndAlso shown.Name = item.Name)
+    End Function
 
     ''' <summary>The names in a list view, in order.</summary>
     Public Shared Function Names(ByVal list As ListView) As String()
