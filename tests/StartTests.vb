@@ -11,6 +11,10 @@ Public Class StartTests
             Assert.Single(User.Rows(User.SettingsFile, "SELECT name FROM sqlite_master WHERE name = 'FFQFIndex'"))
             Assert.True(app.Form.Visible)
         End Using
+        Using app As New User()
+            Assert.Empty(app.Messages)
+            Assert.Equal(ConnectionState.Open, app.Form.dbCONN.State)
+        End Using
     End Sub
 
 End Class
