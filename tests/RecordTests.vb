@@ -1,17 +1,15 @@
 Public Class RecordTests
 
-    Private Shared Function People(ByVal ParamArray names() As String) As String
+    ''' <summary>Opens the records of a table People holding the names given, and gives its file.</summary>
+    Private Shared Function OpenPeople(ByVal app As User, ByVal ParamArray names() As String) As String
         Dim statements As New List(Of String) From {"CREATE TABLE People (Name varchar(30), Age int)"}
         For i = 0 To names.Length - 1
             statements.Add("INSERT INTO People VALUES ('" & names(i) & "', " & (i + 1) * 10 & ")")
         Next
-        Return User.Database(statements.ToArray())
-    End Function
-
-    Private Shared Function Records(ByVal app As User) As User
-        app.OpenDatabase(People("Ann", "Bob", "Cid"))
+        Dim path = User.Database(statements.ToArray())
+        app.OpenDatabase(path)
         app.OpenTable("People")
-        Return app
+        Return path
     End Function
 
     Private Shared Function Shown(ByVal app As User) As String
@@ -20,11 +18,9 @@ Public Class RecordTests
 
     <Fact>
     Public Sub OpeningATableBuildsItsFormAndGrid()
-        Dim path = People("Ann", "Bob")
         Using app As New User()
             Dim form = app.Form
-            app.OpenDatabase(path)
-            app.OpenTable("People")
+            Dim path = OpenPeople(app, "Ann", "Bob")
             Assert.True(form.FraEdit.Visible)
             Assert.False(form.fraTables.Visible)
             Assert.True(form.SmartPanel2.Visible And form.SmartPanel6.Visible)
@@ -48,7 +44,8 @@ Public Class RecordTests
 
     <Fact>
     Public Sub BrowsingMovesFormGridAndCounterTogether()
-        Using app = Records(New User())
+        Using app As New User()
+            OpenPeople(app, "Ann", "Bob", "Cid")
             Dim form = app.Form
             app.Click(form.PictureBox20)
             Assert.Equal("Bob,20,2", Shown(app))
@@ -77,11 +74,9 @@ Public Class RecordTests
 
     <Fact>
     Public Sub NewRecordIsSavedAndReported()
-        Dim path = People("Ann")
         Using app As New User()
             Dim form = app.Form
-            app.OpenDatabase(path)
-            app.OpenTable("People")
+            Dim path = OpenPeople(app, "Ann")
             app.Click(form.PictureBox12)
             Assert.True(form.DV.Items(0).Enabled)
             Assert.Equal("", form.DV.Items(0).Text)
@@ -101,11 +96,9 @@ Public Class RecordTests
 
     <Fact>
     Public Sub UnregisteredCopyStopsAtFiveRecords()
-        Dim path = People("R1", "R2", "R3", "R4", "R5", "R6", "R7")
         Using app As New User()
             Dim form = app.Form
-            app.OpenDatabase(path)
-            app.OpenTable("People")
+            Dim path = OpenPeople(app, "R1", "R2", "R3", "R4", "R5", "R6", "R7")
             app.Click(form.PictureBox12)
             Assert.Single(app.Messages, Function(text) text.StartsWith("Current version of HandyDB .NET is a shareware version."))
             app.Click(form.picCancelEdit)
@@ -127,11 +120,9 @@ Public Class RecordTests
 
     <Fact>
     Public Sub EditingSavesOrCancels()
-        Dim path = People("Ann", "Bob")
         Using app As New User()
             Dim form = app.Form
-            app.OpenDatabase(path)
-            app.OpenTable("People")
+            Dim path = OpenPeople(app, "Ann", "Bob")
             app.Click(form.PictureBox20)
             app.Click(form.picEdit)
             Assert.True(form.DV.Items(0).Enabled)
@@ -153,11 +144,9 @@ Public Class RecordTests
 
     <Fact>
     Public Sub DeletingAsksFirst()
-        Dim path = People("Ann", "Bob")
         Using app As New User()
             Dim form = app.Form
-            app.OpenDatabase(path)
-            app.OpenTable("People")
+            Dim path = OpenPeople(app, "Ann", "Bob")
             app.Answer(DialogResult.No)
             app.Click(form.PictureBox10)
             Assert.Equal(2, User.Rows(path, "SELECT * FROM People").Count)
@@ -181,7 +170,8 @@ Public Class RecordTests
 
     <Fact>
     Public Sub FilterShowsMatchingRecords()
-        Using app = Records(New User())
+        Using app As New User()
+            OpenPeople(app, "Ann", "Bob", "Cid")
             Dim form = app.Form
             app.Click(form.PictureBox13)
             Assert.True(form.FraQuery.Visible)
@@ -203,8 +193,7 @@ Public Class RecordTests
     <Fact>
     Public Sub FilterOperatorsAndRefusals()
         Using app As New User()
-            app.OpenDatabase(People("Ann", "Bob", "Abe", "Cid"))
-            app.OpenTable("People")
+            OpenPeople(app, "Ann", "Bob", "Abe", "Cid")
             Assert.Equal(1, Query(app, "Name", 0, "'Bob'"))
             Assert.Equal(2, Query(app, "Name", 1, "A"))
             Assert.Equal(2, Query(app, "Name", 2, "b"))
@@ -225,7 +214,8 @@ Public Class RecordTests
 
     <Fact>
     Public Sub RecordViewsAndCounter()
-        Using app = Records(New User())
+        Using app As New User()
+            OpenPeople(app, "Ann", "Bob", "Cid")
             Dim form = app.Form
             app.Click(form.mnuGridView)
             Assert.False(form.SmartPanel2.Visible)
@@ -253,7 +243,8 @@ Public Class RecordTests
 
     <Fact>
     Public Sub SoftKeyboardMakesRoomInGridFormAndDesigner()
-        Using app = Records(New User())
+        Using app As New User()
+            OpenPeople(app, "Ann", "Bob", "Cid")
             Dim form = app.Form
             Dim keyboard = form.InputPanel
             app.Click(form.mnuGridView)
