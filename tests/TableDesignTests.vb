@@ -92,7 +92,7 @@ Public Class TableDesignTests
             app.Raise(app.Form.txtFieldLength, "OnKeyPress", digit)
             Assert.True(letter.Handled)
             Assert.False(digit.Handled)
-            Assert.Equal({"Input numbers only"}, app.Messages.ToArray())
+            Assert.Single(app.Messages, "Input numbers only")
         End Using
     End Sub
 
