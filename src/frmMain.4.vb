@@ -134,6 +134,8 @@ Partial Public Class frmMain
             MsgBox(eLF.Message & " - Error reading form data.")
         End Try
 
+        ' The grid takes a current row only once it has a window, so its panel is shown first.
+        FraEdit.Visible = True
         Try
             rsActiveTable = New Recordset
             ' Brackets let table names that contain spaces be used.
@@ -154,7 +156,6 @@ Partial Public Class frmMain
         DisableEvents = False
         DV.AutoRefresh = True
         fraTables.Visible = False
-        FraEdit.Visible = True
     End Sub
 
     ''' <summary>
@@ -295,6 +296,9 @@ Partial Public Class frmMain
         ' Back to tables
         lstTables.Items(lstTables.SelectedIndices(0)).Selected = False
         Try
+            ' The focus leaves the grid for the table list before the grid is unbound.
+            fraTables.Visible = True
+            lstTables.Focus()
             DV.Visible = False
             ' Both bindings are dropped before the recordset is closed, so no bound control is
             ' left on a closed recordset. Errors in this block are ignored.

@@ -366,17 +366,8 @@ Partial Public Class frmMain
             ' zero, which is record position 5. The message is shown before the move.
             If rsActiveTable.AbsolutePosition >= 6 Then
                 SharewareMsg()
-                'limits the shareware version to 5 records of table
-                Try
-                    ' Errors while pulling back are ignored, which leaves the grid where it was.
-                    rsActiveTable.Move(4, InTheHand.AdoceNet.Bookmarks.Beginning)
-                    DataGrid.CurrentRowIndex = 4
-                    rsActiveTable.AbsolutePosition = DataGrid.CurrentRowIndex + 1
-                    DataGrid.Select(DataGrid.CurrentRowIndex)
-
-                Catch ex As Exception
-
-                End Try
+                ' The grid takes a new row only once this event is over, so the pull-back is posted.
+                BeginInvoke(New MethodInvoker(AddressOf PullBackToFifthRecord))
             Else
                 'Cell can be positioned here; mark record current
                 Try
@@ -406,6 +397,20 @@ Partial Public Class frmMain
             ViewRecords()
 
         End If
+    End Sub
+
+    Private Sub PullBackToFifthRecord()
+        'limits the shareware version to 5 records of table
+        Try
+            ' Errors while pulling back are ignored, which leaves the grid where it was.
+            rsActiveTable.Move(4, InTheHand.AdoceNet.Bookmarks.Beginning)
+            DataGrid.CurrentRowIndex = 4
+            rsActiveTable.AbsolutePosition = DataGrid.CurrentRowIndex + 1
+            DataGrid.Select(DataGrid.CurrentRowIndex)
+
+        Catch ex As Exception
+
+        End Try
     End Sub
 
     Private Sub SharewareMsg()

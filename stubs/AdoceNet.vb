@@ -245,10 +245,11 @@ Namespace InTheHand.AdoceNet
     ''' <summary>
     ''' The rows of a table or a SELECT, all read at once, with a cursor over them. Rows of a table
     ''' (a table name, or SELECT * FROM the table with WHERE or ORDER BY) are written back by their
-    ''' rowid; other sources are read-only.
+    ''' rowid; other sources are read-only. The cursor follows the current row of the rows'
+    ''' binding, which every form's BindingContext shares.
     ''' </summary>
     Public Class Recordset
-        Implements IDisposable, IEnumerable, IListSource
+        Implements IDisposable, IEnumerable, IListSource, ICurrencyManagerProvider
 
         Private conn As Connection
         Private tableName As String ' Nothing when read-only
@@ -261,6 +262,8 @@ Namespace InTheHand.AdoceNet
         Private gap As Boolean ' the current row was deleted: pos is the row after it
         Private editRow As DataRow ' the new or edited row until Update
         Private adding As Boolean
+        Private ReadOnly binding As New BindingContext()
+        Private WithEvents follower As CurrencyManager
 
         Public Sub New()
         End Sub
@@ -466,7 +469,8 @@ Namespace InTheHand.AdoceNet
 
         ''' <summary>
         ''' Deletes the current row from the file and from the recordset. The cursor stays in its
-        ''' place, so that MoveNext goes on to the row after it.
+        ''' place, so that MoveNext goes on to the row after it; a bound recordset's binding puts it
+        ''' there at once.
         ''' </summary>
         Public Sub Delete()
             CheckUpdatable()
@@ -481,8 +485,8 @@ Namespace InTheHand.AdoceNet
                 cmd.ExecuteNonQuery()
             End Using
             rowids.Remove(row)
-            table.Rows.Remove(row)
             gap = True
+            table.Rows.Remove(row)
         End Sub
 
         Public Sub MoveNext()
@@ -580,6 +584,23 @@ Namespace InTheHand.AdoceNet
         Public Function GetList() As IList Implements IListSource.GetList
             Return table.DefaultView
         End Function
+
+        Public ReadOnly Property CurrencyManager() As CurrencyManager Implements ICurrencyManagerProvider.CurrencyManager
+            Get
+                follower = binding(table.DefaultView)
+                Return follower
+            End Get
+        End Property
+
+        Public Function GetRelatedCurrencyManager(ByVal dataMember As String) As CurrencyManager _
+            Implements ICurrencyManagerProvider.GetRelatedCurrencyManager
+            Return binding(table.DefaultView, dataMember)
+        End Function
+
+        ''' <summary>A position set on the binding, or a deleted row's successor, becomes the current row.</summary>
+        Private Sub follower_CurrentChanged(ByVal sender As Object, ByVal e As EventArgs) Handles follower.CurrentChanged
+            MoveTo(follower.Position)
+        End Sub
 
     End Class
 

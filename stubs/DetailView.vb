@@ -262,7 +262,7 @@ Namespace Resco.Controls
             Dim x As Integer = labelWidth + separator
             Dim editorWidth As Integer = Math.Max(width - x, 10)
             Editor.SetBounds(x, y, editorWidth, _height)
-            Dim h As Integer = Math.Max(_height, Editor.Height)
+            Dim h As Integer = Math.Max(Math.Max(_height, Editor.Height), Caption.PreferredHeight) ' Mono draws no caption it can't fit
             Caption.SetBounds(0, y, labelWidth, h)
             Dim showError As Boolean = Not String.IsNullOrEmpty(ErrorLine.Text)
             ErrorLine.Visible = showError

@@ -20,7 +20,9 @@ Public Class RecordTests
     Public Sub OpeningATableBuildsItsFormAndGrid()
         Using app As New User()
             Dim form = app.Form
+            Dim before = app.Messages.Count
             Dim path = OpenPeople(app, "Ann", "Bob")
+            Assert.Equal(before, app.Messages.Count)
             Assert.True(form.FraEdit.Visible)
             Assert.False(form.fraTables.Visible)
             Assert.True(form.SmartPanel2.Visible And form.SmartPanel6.Visible)
@@ -64,6 +66,13 @@ Public Class RecordTests
             form.DataGrid.CurrentRowIndex = 0
             Application.DoEvents()
             Assert.Equal("Ann,10,1", Shown(app))
+            form.DataGrid.Focus()
+            app.Click(form.PictureBox8)
+            form.lstTables.Focus()
+            Application.DoEvents()
+            Assert.True(form.lstTables.Focused)
+            Assert.True(form.fraTables.Visible)
+            app.OpenTable("People")
 
             app.Raise(form.Led, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0))
             Assert.Equal("3", form.Led.Text)
@@ -105,16 +114,20 @@ Public Class RecordTests
             For i = 1 To 5
                 app.Click(form.PictureBox20)
             Next
-            Assert.Equal("R6,60,6", Shown(app))
+            Assert.Equal("R5,50,5", Shown(app))
             app.Click(form.PictureBox20)
-            Assert.Equal("R6,60,6", Shown(app))
+            Assert.Equal("R5,50,5", Shown(app))
             Assert.Equal(3, app.Messages.Where(Function(text) text.StartsWith("Current version")).Count())
 
             form.DataGrid.CurrentRowIndex = 6
             Application.DoEvents()
             Assert.Equal(4, app.Messages.Where(Function(text) text.StartsWith("Current version")).Count())
-            Assert.Equal("R6,60,6", Shown(app))
+            Assert.Equal("R5,50,5", Shown(app))
+            app.Click(form.picEdit)
+            form.DV.Items(1).Text = "66"
+            app.Click(form.PictureBox11)
             Assert.Equal(7, User.Rows(path, "SELECT * FROM People").Count)
+            Assert.Equal({"R5", "66", "R7", "70"}, User.Rows(path, "SELECT Name, Age FROM People WHERE rowid IN (5, 7)").SelectMany(Function(row) row).Select(Function(value) value.ToString()).ToArray())
         End Using
     End Sub
 
@@ -146,14 +159,16 @@ Public Class RecordTests
     Public Sub DeletingAsksFirst()
         Using app As New User()
             Dim form = app.Form
-            Dim path = OpenPeople(app, "Ann", "Bob")
+            Dim path = OpenPeople(app, "Ann", "Bob", "Cid")
             app.Answer(DialogResult.No)
             app.Click(form.PictureBox10)
-            Assert.Equal(2, User.Rows(path, "SELECT * FROM People").Count)
-            app.Answer(DialogResult.Yes)
+            Assert.Equal(3, User.Rows(path, "SELECT * FROM People").Count)
+            app.Answer(DialogResult.Yes, DialogResult.Yes)
             app.Click(form.PictureBox10)
-            Assert.Equal({"Bob"}, User.Rows(path, "SELECT Name FROM People").Select(Function(row) row(0)).ToArray())
+            app.Click(form.PictureBox10)
+            Assert.Equal({"Cid"}, User.Rows(path, "SELECT Name FROM People").Select(Function(row) row(0)).ToArray())
             Assert.Equal(1, form.rsActiveTable.Count)
+            Assert.Equal("Cid,30,1", Shown(app))
         End Using
     End Sub
 
