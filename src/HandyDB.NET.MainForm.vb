@@ -88,6 +88,7 @@ Partial Public Class frmMain
         Catch e2 As TypeLoadException
             MessageBox.Show("Error: ADOCE 3.1 is not installed on your device.")
             Application.Exit()
+            Exit Sub
         End Try
 
         ' Every panel sits at 1,1 on top of the others. Which one shows is chosen by toggling
@@ -144,6 +145,7 @@ Partial Public Class frmMain
             dbCONN.Close()
         Catch ex As Exception
             MsgBox(ex.Message & " - Error creating default database.", vbCritical + vbOKOnly, "HandyDB Error")
+            Exit Sub
         End Try
 
         Try
@@ -199,6 +201,7 @@ Partial Public Class frmMain
 
         Catch ex2 As Exception
             MsgBox(ex2.Message)
+            Exit Sub
         End Try
 
         MsgBox("Default Database created with success!", MsgBoxStyle.Information + MsgBoxStyle.OKOnly, "HandyDB .NET")
@@ -354,6 +357,14 @@ Partial Public Class frmMain
         If rslt = DialogResult.OK Then
             lcNewDBName = ""
             lcNewDBName = DlgSaveDB.FileName
+            ' The file is created first, so a name that cannot be created leaves the open database
+            ' as it was.
+            Try
+                CreateNewDB(lcNewDBName)
+            Catch ex As Exception
+                MsgBox(ex.Message & " - Error creating database.", vbCritical + vbOKOnly, "HandyDB Error")
+                Exit Sub
+            End Try
             lstTables.Items.Clear()
 
             ' The connection is closed and its string cleared before it is reopened on the new
@@ -364,7 +375,6 @@ Partial Public Class frmMain
             End If
 
             gcDBName = lcNewDBName
-            CreateNewDB(gcDBName)
             cnDataFile.Open(lcNewDBName)
             SmartPanel1.Visible = False
             fraTables.Refresh()
@@ -383,8 +393,6 @@ Partial Public Class frmMain
         Dim rslt As DialogResult
         Dim cmdString As String
 
-        If cnDataFile.State = ConnectionState.Open Then cnDataFile.Close()
-
         With dlgOpenDB
             .Filter = "Database|*.cdb"
             rslt = .ShowDialog
@@ -393,6 +401,8 @@ Partial Public Class frmMain
 
         If rslt = DialogResult.OK Then
             cmdString = dlgOpenDB.FileName
+            ' Closed only once a file is chosen, so Cancel keeps the shown database open.
+            If cnDataFile.State = ConnectionState.Open Then cnDataFile.Close()
             cnDataFile.Open(cmdString)
             gcDBName = cmdString
             DisplayTables()
@@ -410,9 +420,12 @@ Partial Public Class frmMain
         Dim cnDataBase As New Connection
 
         cnDataBase.Open()
-        ' Single quotes are doubled inside the SQL literal, so a'b.cdb becomes 'a''b.cdb'.
-        cnDataBase.Execute("CREATE DATABASE '" & Replace(NewDBName, "'", "''") & "'")
-        cnDataBase.Close()
+        Try
+            ' Single quotes are doubled inside the SQL literal, so a'b.cdb becomes 'a''b.cdb'.
+            cnDataBase.Execute("CREATE DATABASE '" & Replace(NewDBName, "'", "''") & "'")
+        Finally
+            cnDataBase.Close()
+        End Try
 
         MsgBox("Database '" & NewDBName & "' created with sucess!", _
                 MsgBoxStyle.Information + MsgBoxStyle.OKOnly, "Database Created")
@@ -433,6 +446,7 @@ Partial Public Class frmMain
 
         lstTables.Items.Clear()
         liCount = 0
+        Erase gaTableList
         ' Hidden while filling so the list is not redrawn for every added item.
         lstTables.Visible = False
         ' Each item of the recordset is one row of the MSysTables catalog.
@@ -446,8 +460,8 @@ Partial Public Class frmMain
             If loField("TableFlags").Value = 0 Then
                 loItem.ImageIndex = 1
                 lstTables.Items.Add(loItem)
-                ' gaTableList grows by one slot per user table. When there are none, it is not
-                ' reassigned here.
+                ' gaTableList grows by one slot per user table. When there are none, it stays
+                ' Nothing.
                 ReDim Preserve gaTableList(liCount)
                 gaTableList(liCount) = loField("TableName").Value
                 liCount += 1
@@ -556,6 +570,10 @@ Partial Public Class frmMain
                 Next
 
             End If
+            rsForms.Close()
+            rsForms.Dispose()
+            rsFormCtl.Close()
+            rsFormCtl.Dispose()
         Catch ex As Exception
             MsgBox(ex.Message & " - Error deleting Form.", MsgBoxStyle.Exclamation, "Delete Form")
         End Try

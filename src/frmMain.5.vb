@@ -36,7 +36,7 @@ Partial Public Class frmMain
                         lcDataType = "Ole Object"
                     Case "Int32"
                         lcDataType = "Integer"
-                    Case "Small Integer"
+                    Case "Int16"
                         lcDataType = "smallint"
                     Case "Double"
                         lcDataType = "Double"
@@ -121,6 +121,8 @@ Partial Public Class frmMain
                     lcFieldAttribil = "[" & Me.lstProperties.Items.Item(liCount).Text & "]"
 
                     lcConType = Me.lstProperties.Items.Item(liCount).SubItems(1).Text
+                    ' A field added with no type gets none, not the type of the field before it.
+                    lcDataType = ""
 
                     Select Case lcConType
 
@@ -482,12 +484,15 @@ Partial Public Class frmMain
                 Me.DV.Items.Item(li_tel).TextFont = New System.Drawing.Font( _
                                                         Me.DV.Items.Item(li_tel).TextFont.Name, _
                                                         Me.DV.Items.Item(li_tel).TextFont.Size, _
-                                                        Me.DV.Items.Item(li_tel).TextFont.Style Or FontStyle.Regular)
+                                                        FontStyle.Regular)
             Next li_tel
 
             Me.rsActiveTable.Update()
 
         Catch Mierror As Exception
+            ' The form stays in entry mode with what was typed, so it can be put right and saved.
+            MsgBox(Mierror.Message & " - Error saving new record.", MsgBoxStyle.Critical, "Save Record")
+            Exit Sub
         End Try
 
         UltimoID = "Save new record"
@@ -562,7 +567,7 @@ Partial Public Class frmMain
                 Me.DV.Items.Item(liCount).TextFont = New System.Drawing.Font( _
                                                         Me.DV.Items.Item(liCount).TextFont.Name, _
                                                         Me.DV.Items.Item(liCount).TextFont.Size, _
-                                                        Me.DV.Items.Item(liCount).TextFont.Style Or FontStyle.Regular)
+                                                        FontStyle.Regular)
             Next liCount
 
             Me.rsActiveTable.Update()
@@ -571,8 +576,10 @@ Partial Public Class frmMain
             ' row.
             Me.rsActiveTable.AbsolutePosition = Me.DataGrid.CurrentRowIndex + 1
         Catch MiError As Exception
-
-
+            ' The form stays in edit mode with the edit, so it can be put right and saved.
+            MsgBox(MiError.Message & " - Error updating record.", MsgBoxStyle.Critical, "Update Record")
+            Me.DisableEvents = False
+            Exit Sub
         End Try
 
         If Me.chkMessage.Checked Then

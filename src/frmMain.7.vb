@@ -553,20 +553,22 @@ Partial Public Class frmMain
             Exit Sub
         End If
         ' The field name comes from the first selected list entry.
-        A = "ALTER TABLE [" & gcTableName & "] DROP [" & ListView1.Items(ListView1.SelectedIndices(0)).Text & "]"
-        ListView1.Items.RemoveAt(ListView1.SelectedIndices(0))
+        A = "ALTER TABLE [" & gcTableName & "] DROP [" & ListView1.Items(ListView1.SelectedIndices(0)).Text.Replace("]", "]]") & "]"
 
         cnConnection = New Connection
         Try
             ' A separate connection is opened on the gcDBName path for the schema change.
             cnConnection.Open(gcDBName)
             cnConnection.ExecuteNonQuery(A)
-            cnConnection.Close()
-            cnConnection.Dispose()
+            ' The list entry goes only once the field is dropped.
+            ListView1.Items.RemoveAt(ListView1.SelectedIndices(0))
         Catch ex As Exception
             ' The failing statement is shown before the error message.
             MsgBox(A)
             MsgBox(ex.Message, 16, "Error removing field")
+        Finally
+            cnConnection.Close()
+            cnConnection.Dispose()
         End Try
     End Sub
 
@@ -625,10 +627,16 @@ Partial Public Class frmMain
 
         B = New Connection
         A = "ALTER TABLE [" & gcTableName & "] TO [" & txtNewTableName.Text & "]"
-        B.Open(gcDBName)
-        B.ExecuteNonQuery(A)
-        B.Close()
-        B.Dispose()
+        Try
+            B.Open(gcDBName)
+            B.ExecuteNonQuery(A)
+        Catch ex As Exception
+            MsgBox(ex.Message, 16, "Rename Table")
+            Exit Sub
+        Finally
+            B.Close()
+            B.Dispose()
+        End Try
         ' gcTableName takes the new name only after the ALTER has run.
         gcTableName = txtNewTableName.Text
         txtTableName.Text = ""

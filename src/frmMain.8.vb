@@ -23,8 +23,10 @@ Partial Public Class frmMain
 
 #Region "Creating Table"
     Private Sub btnRenameField_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnRenameField.Click
-        ' Assumes a field row is selected; with no selection this line throws before any other
-        ' check runs.
+        If ListView1.SelectedIndices.Count = 0 Then
+            MsgBox("No item has been selected.", MsgBoxStyle.Information, "Rename Field")
+            Exit Sub
+        End If
         Dim index As Object = ListView1.SelectedIndices.Item(0)
         If txtNewFieldName.Text = "" Then
             MessageBox.Show("You need to Enter the new table name to proceed!", "Rename Table", _
@@ -53,21 +55,27 @@ Partial Public Class frmMain
             'and remember your code should be compliant with SQL instruction
             Dim dba As New InTheHand.AdoceNet.Connection
 
-            ' Closing brackets in the new name are doubled so the name stays inside its brackets.
-            ' For example, a]b becomes [a]]b].
+            ' Closing brackets in the field names are doubled so each name stays inside its
+            ' brackets. For example, a]b becomes [a]]b].
             Dim gsSQL As String = "ALTER TABLE [" _
                 + gcTableName + "] RENAME [" _
-                + txtOldFieldName.Text + _
+                + txtOldFieldName.Text.Replace("]", "]]") + _
                 "] TO [" _
                 + txtNewFieldName.Text.Replace("]", "]]") + "]"
 
-            dba.Open(gcDBName)
-            dba.ExecuteNonQuery(gsSQL)
+            Try
+                dba.Open(gcDBName)
+                dba.ExecuteNonQuery(gsSQL)
+            Catch ex As Exception
+                MsgBox(ex.Message, MsgBoxStyle.Critical, "Rename Field")
+                Exit Sub
+            Finally
+                dba.Close()
+                dba.Dispose()
+            End Try
             ' This runs only after ExecuteNonQuery returned, so the list shows the new name only
             ' when the rename succeeded.
             ListView1.Items(ListView1.SelectedIndices(0)).Text = txtNewFieldName.Text
-            dba.Close()
-            dba.Dispose()
             ' Clears the selection through the index saved at the start of the handler.
             ListView1.Items.Item(index).Selected = False
             txtOldFieldName.Text = ""
@@ -93,14 +101,13 @@ Partial Public Class frmMain
         If MyResult = vbNo Then
             Exit Sub
         End If
+        ' The stored form is erased only once the drop is confirmed.
+        DeleteForm()
 
         ' Built before the row is removed below, while the selection still points at the field
         ' being dropped.
         Dim gsSQL As String = _
-        "ALTER TABLE [" + gcTableName + "] DROP [" + ListView1.Items(ListView1.SelectedIndices.Item(0)).Text + "]"
-
-        ' The list row is removed before the DROP runs, and the Catch below does not put it back.
-        ListView1.Items.RemoveAt(ListView1.SelectedIndices(0))
+        "ALTER TABLE [" + gcTableName + "] DROP [" + ListView1.Items(ListView1.SelectedIndices.Item(0)).Text.Replace("]", "]]") + "]"
 
         Dim dba As New InTheHand.AdoceNet.Connection
         Try
@@ -108,13 +115,15 @@ Partial Public Class frmMain
             dba.Open(gcDBName)
 
             dba.ExecuteNonQuery(gsSQL)
-            dba.Close()
-            dba.Dispose()
+            ' The list row is removed only once the DROP has run.
+            ListView1.Items.RemoveAt(ListView1.SelectedIndices(0))
         Catch ex As Exception
             ' Shows the failing statement first, then the error text.
             MsgBox(gsSQL)
             MsgBox(ex.Message, MsgBoxStyle.Critical, "Error removing field")
-
+        Finally
+            dba.Close()
+            dba.Dispose()
         End Try
 
     End Sub
@@ -128,15 +137,12 @@ Partial Public Class frmMain
                      & vbNewLine & "Do you want to continue?", _
                      "Alter Table", MessageBoxButtons.YesNo, MessageBoxIcon.Question, _
                      MessageBoxDefaultButton.Button2)
-                ' Yes needs no action here, because the form is deleted just below.
+                ' Yes needs no action here, because AlterRemoveField deletes the form.
                 Case DialogResult.Yes
                 Case DialogResult.No
                     Exit Sub
             End Select
         End If
-        ' Runs on every path that reaches here, whether or not a form exists. It also runs before
-        ' AlterRemoveField checks the selection or asks for confirmation.
-        DeleteForm()
         AlterRemoveField()
 
     End Sub
@@ -212,10 +218,16 @@ Partial Public Class frmMain
             End Select
             Dim dba As New InTheHand.AdoceNet.Connection
 
-            dba.Open(gcDBName)
-            dba.ExecuteNonQuery(sSQL)
-            dba.Close()
-            dba.Dispose()
+            Try
+                dba.Open(gcDBName)
+                dba.ExecuteNonQuery(sSQL)
+            Catch ex As Exception
+                MsgBox(ex.Message, MsgBoxStyle.Critical, "Add Field")
+                Exit Sub
+            Finally
+                dba.Close()
+                dba.Dispose()
+            End Try
 
             index = New ListViewItem
             index.Text = txtFieldAddName.Text
@@ -756,8 +768,10 @@ Public Class clsHelp
         End If
 
         ' A timeout of 0 only polls the process handle. The result is not used, and True is
-        ' returned whenever the process started.
+        ' returned whenever the process started. The handles are not needed after that.
         retval = WaitForSingleObject(pi.hProcess, 0)
+        CloseHandle(pi.hThread)
+        CloseHandle(pi.hProcess)
 
         Return True
 

@@ -44,8 +44,10 @@ Public Class AlterTableTests
             Assert.True(form.FraalterTable.Visible And form.FraRenameField.Visible)
             Assert.Equal({"Name", "Text", "30"}, form.ListView1.Items(0).SubItems.Cast(Of ListViewItem.ListViewSubItem)().Select(Function(cell) cell.Text).ToArray())
             Assert.Equal("Integer", form.ListView1.Items(1).SubItems(1).Text)
-            form.ListView1.Items(1).Selected = True
             form.txtNewFieldName.Text = "Years"
+            form.btnRenameField.PerformClick()
+            Assert.Contains("No item has been selected.", app.Messages)
+            form.ListView1.Items(1).Selected = True
             app.Answer(DialogResult.No)
             form.btnRenameField.PerformClick()
             Assert.Equal("Name,Age", Columns(path, "People"))
@@ -69,7 +71,12 @@ Public Class AlterTableTests
             StoreFormOf(app, "People")
             app.Click(form.mnuDropField)
             Assert.True(form.FraDeleteField.Visible)
+            app.Answer(DialogResult.Yes)
+            form.btnDeleteField.PerformClick()
             form.ListView1.Items(2).Selected = True
+            app.Answer(DialogResult.Yes, DialogResult.No)
+            form.btnDeleteField.PerformClick()
+            Assert.Equal(4, StoredForms(path, "People"))
             app.Answer(DialogResult.Yes, DialogResult.Yes)
             form.btnDeleteField.PerformClick()
             Assert.Equal("Name,Years", Columns(path, "People"))
@@ -79,8 +86,13 @@ Public Class AlterTableTests
             app.Click(form.mnuRenameTable)
             Assert.True(form.FraRenameTable.Visible)
             Assert.Equal("People", form.txtOldTableName.Text)
-            form.txtNewTableName.Text = "Persons"
+            User.Rows(path, "CREATE TABLE Things (Id int)")
+            form.txtNewTableName.Text = "Things"
             app.Answer(DialogResult.Yes)
+            form.btnRenameTable.PerformClick()
+            Assert.Contains(app.Messages, Function(text) text.Contains("already"))
+            Assert.Equal("Name,Years", Columns(path, "People"))
+            form.txtNewTableName.Text = "Persons"
             form.btnRenameTable.PerformClick()
             Assert.Equal("Name,Years", Columns(path, "Persons"))
             Assert.Equal({"Persons"}, User.Names(form.lstTables))

@@ -11,6 +11,12 @@ Public Class DatabaseTests
             Assert.True(app.Form.fraTables.Visible)
             Assert.Empty(app.Form.lstTables.Items)
             Assert.True(app.Form.mnuCloseDatabase.Enabled)
+
+            app.Answer(path, DialogResult.Yes)
+            app.Click(app.Form.MenuItem8)
+            Assert.Contains(app.Messages, Function(text) text.EndsWith(" - Error creating database."))
+            Assert.True(app.Form.fraTables.Visible)
+            Assert.Equal(ConnectionState.Open, app.Form.cnDataFile.State)
         End Using
     End Sub
 
@@ -22,6 +28,14 @@ Public Class DatabaseTests
             Assert.Equal({"People", "Things"}, User.Names(app.Form.lstTables))
             Assert.False(app.Form.SmartPanel1.Visible)
             Assert.True(app.Form.fraTables.Visible)
+
+            app.Answer(DialogResult.Cancel)
+            app.Click(app.Form.MenuItem9)
+            Assert.Equal({"People", "Things"}, User.Names(app.Form.lstTables))
+            Dim before = app.Messages.Count
+            app.OpenTable("Things")
+            Assert.Equal(before, app.Messages.Count)
+            Assert.True(app.Form.FraEdit.Visible)
         End Using
     End Sub
 

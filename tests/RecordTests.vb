@@ -86,11 +86,17 @@ Public Class RecordTests
         Using app As New User()
             Dim form = app.Form
             Dim path = OpenPeople(app, "Ann")
+            User.Rows(path, "CREATE UNIQUE INDEX OneName ON People (Name)")
             app.Click(form.PictureBox12)
             Assert.True(form.DV.Items(0).Enabled)
             Assert.Equal("", form.DV.Items(0).Text)
-            form.DV.Items(0).Text = "Dan"
+            form.DV.Items(0).Text = "Ann"
             form.DV.Items(1).Text = "50"
+            app.Click(form.PictureBox11)
+            Assert.Contains(app.Messages, Function(text) text.EndsWith(" - Error saving new record."))
+            Assert.False(form.FraMessage.Visible)
+            Assert.Equal("Ann,50,1", Shown(app))
+            form.DV.Items(0).Text = "Dan"
             app.Click(form.PictureBox11)
             Assert.Single(User.Rows(path, "SELECT * FROM People WHERE Name = 'Dan' AND Age = 50"))
             Assert.Equal(2, form.rsActiveTable.Count)
@@ -136,9 +142,16 @@ Public Class RecordTests
         Using app As New User()
             Dim form = app.Form
             Dim path = OpenPeople(app, "Ann", "Bob")
+            User.Rows(path, "CREATE UNIQUE INDEX OneName ON People (Name)")
             app.Click(form.PictureBox20)
             app.Click(form.picEdit)
             Assert.True(form.DV.Items(0).Enabled)
+            form.DV.Items(0).Text = "Ann"
+            app.Click(form.PictureBox11)
+            Assert.Contains(app.Messages, Function(text) text.EndsWith(" - Error updating record."))
+            Assert.False(form.FraMessage.Visible)
+            Assert.True(form.DV.Items(0).Enabled)
+            Assert.Equal("Ann,20,2", Shown(app))
             form.DV.Items(0).Text = "Bea"
             app.Click(form.PictureBox11)
             Assert.Equal({"Ann", "Bea"}, User.Rows(path, "SELECT Name FROM People ORDER BY rowid").Select(Function(row) row(0)).ToArray())

@@ -51,9 +51,10 @@ Public Class TableDesignTests
             AddField(app, "Born", "Date/Time", "")
             AddField(app, "Done", "Yes/No", "")
             AddField(app, "Photo", "OLE Object", "")
+            AddField(app, "Extra", "", "")
             app.Answer(DialogResult.Yes)
             app.Click(app.Form.PictureBox24)
-            Assert.Equal("CREATE TABLE [AllTypes] ([Notes] text , [Small] smallint , [Price] float , [Born] datetime , [Done]  bit , [Photo] long varbinary )",
+            Assert.Equal("CREATE TABLE [AllTypes] ([Notes] text , [Small] smallint , [Price] float , [Born] datetime , [Done]  bit , [Photo] long varbinary , [Extra]  )",
                          User.Rows(path, "SELECT sql FROM sqlite_master WHERE name = 'AllTypes'")(0)(0))
             Assert.Equal("CREATE INDEX PrimaryKey1 ON [AllTypes] ([Small] DESC)", User.Rows(path, "SELECT sql FROM sqlite_master WHERE type = 'index'")(0)(0))
         End Using

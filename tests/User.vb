@@ -29,7 +29,7 @@ Public Class User
     ''' <summary>
     ''' The answers to give, in order: a DialogResult presses that button of a message box (OK
     ''' when none is queued), a String is typed into a file dialog or the registration form, a
-    ''' Color is picked in the colour dialog.
+    ''' DialogResult given to a file dialog cancels it, a Color is picked in the colour dialog.
     ''' </summary>
     Public Sub Answer(ByVal ParamArray given() As Object)
         For Each one In given
@@ -92,7 +92,9 @@ Public Class User
         ElseIf owner IsNot Nothing Then
             Dim dialog = owner.GetValue(shown)
             Dim given = NextAnswer()
-            If TypeOf dialog Is FileDialog Then
+            If TypeOf dialog Is FileDialog AndAlso TypeOf given Is DialogResult Then
+                Field(Of Button)(dialog, "cancelButton").PerformClick()
+            ElseIf TypeOf dialog Is FileDialog Then
                 Field(Of ComboBox)(dialog, "fileNameComboBox").Text = given
                 Field(Of Button)(dialog, "openSaveButton").PerformClick()
             ElseIf TypeOf dialog Is ColorDialog Then
