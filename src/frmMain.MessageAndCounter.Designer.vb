@@ -8,6 +8,7 @@ Imports InTheHand.Net.Bluetooth
 Imports InTheHand.Net.Ports
 
 Imports LEDControl
+Imports rrice.controls
 
 Partial Class frmMain
     Inherits System.Windows.Forms.Form
