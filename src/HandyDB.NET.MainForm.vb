@@ -49,7 +49,7 @@ Partial Public Class frmMain
     End Sub
 #End Region
     Private Sub MainForm_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        Dim splashThread As New Thread(New ThreadStart(AddressOf Me.StartSplash))
+        Dim splashThread As New Thread(New ThreadStart(AddressOf StartSplash))
         splashThread.Start()
         ' The loop below reads splash, so the splash thread must have set it by the time this
         ' sleep ends.
@@ -75,13 +75,6 @@ Partial Public Class frmMain
         MyBase.OnClosing(e)
     End Sub
     Private Sub frmMain_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        Dim gcPath As String = Assembly.GetExecutingAssembly.GetName.CodeBase
-
-        Try
-        Catch e1 As Exception
-
-        End Try
-
         Try
             ' Creating a Connection raises TypeLoadException when the ADOCE runtime is absent.
             cnDataFile = New Connection
@@ -582,11 +575,8 @@ Partial Public Class frmMain
     Private Sub PictureBox4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PictureBox4.Click
 
         If lstTables.SelectedIndices.Count = 1 Then
-            Dim lcStringSelected As String
-
             ' The name is taken from the focused item, while the check above counts selected
             ' items.
-            lcStringSelected = "[" & lstTables.FocusedItem.Text & "]"
             gcTableName = lstTables.FocusedItem.Text
 
             ' When no layout is stored for the table, one is created first, so LoadForm always

@@ -173,7 +173,7 @@ Partial Public Class frmMain
     ''' </summary>
     Private Sub AddAlteredField()
 
-        Dim index As ListViewItem
+        Dim laField As ListViewItem
         Dim sSQL As String
 
         If txtFieldAddName.Text = "" Then
@@ -229,13 +229,13 @@ Partial Public Class frmMain
                 dba.Dispose()
             End Try
 
-            index = New ListViewItem
-            index.Text = txtFieldAddName.Text
-            index.SubItems.Add(cboAlterData.Text)
+            laField = New ListViewItem
+            laField.Text = txtFieldAddName.Text
+            laField.SubItems.Add(cboAlterData.Text)
             ' For non-Text types this sub-item is empty, because choosing the type clears the
             ' length box.
-            index.SubItems.Add(txtAlterLenght.Text)
-            ListView1.Items.Add(index)
+            laField.SubItems.Add(txtAlterLenght.Text)
+            ListView1.Items.Add(laField)
 
             txtFieldAddName.Text = ""
             ' Setting the index to -1 can raise SelectedIndexChanged, which runs the Case Else
@@ -643,13 +643,12 @@ Partial Public Class frmMain
 
         Dim pi As clsHelp.ProcessInfo
         Dim exe As String
-        Dim res As Integer
         exe = "peghelp.exe"
 
         pi = New clsHelp.ProcessInfo
         ' Starts the help viewer at the index anchor of the help page. The call returns without
         ' waiting for the viewer.
-        res = clsHelp.CreateProcess(exe, "\Windows\hdbnethelp.htm#index", pi)
+        clsHelp.CreateProcess(exe, "\Windows\hdbnethelp.htm#index", pi)
     End Sub
 
     Private Sub PictureBox23_ParentChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles PictureBox23.ParentChanged
@@ -745,10 +744,8 @@ Public Class clsHelp
     End Class
 
     Public Shared Function CreateProcess(ByVal ExeName As String, ByVal CmdLine As String, ByVal pi As ProcessInfo) As Boolean
-        Dim dwThreadId As Integer = -1
         Dim StartupInfo() As Byte
         Dim retval As Integer
-        Dim procRes As Integer = 0
 
         ' pi is passed ByVal, so a ProcessInfo created here is not seen by the caller.
         If IsNothing(pi) = True Then

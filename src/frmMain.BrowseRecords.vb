@@ -59,14 +59,14 @@ Partial Public Class frmMain
                         DV.Items.Add(txt)
                         ' The item Name must be set before ExecuteSQL or ReadCSV runs, because
                         ' both look the combo up with DV.Items(FldName).
-                        DirectCast(txt, Item).Name = rsFormCtl.Fields("FieldName").Value
-                        DirectCast(txt, Item).Text = rsFormCtl.Fields("CtlText").Value
-                        DirectCast(txt, Item).Label = rsFormCtl.Fields("Label").Value
-                        DirectCast(txt, Item).Height = rsFormCtl.Fields("CtlHeight").Value
-                        DirectCast(txt, Item).LabelForeColor = Color.FromArgb(rsFormCtl.Fields("LblForeColor").Value)
-                        DirectCast(txt, Item).LabelBackColor = Color.FromArgb(rsFormCtl.Fields("LblBackColor").Value)
-                        DirectCast(txt, Item).TextForeColor = Color.FromArgb(rsFormCtl.Fields("TextForeColor").Value)
-                        DirectCast(txt, Item).TextBackColor = Color.FromArgb(rsFormCtl.Fields("TextBackColor").Value)
+                        txt.Name = rsFormCtl.Fields("FieldName").Value
+                        txt.Text = rsFormCtl.Fields("CtlText").Value
+                        txt.Label = rsFormCtl.Fields("Label").Value
+                        txt.Height = rsFormCtl.Fields("CtlHeight").Value
+                        txt.LabelForeColor = Color.FromArgb(rsFormCtl.Fields("LblForeColor").Value)
+                        txt.LabelBackColor = Color.FromArgb(rsFormCtl.Fields("LblBackColor").Value)
+                        txt.TextForeColor = Color.FromArgb(rsFormCtl.Fields("TextForeColor").Value)
+                        txt.TextBackColor = Color.FromArgb(rsFormCtl.Fields("TextBackColor").Value)
                         If rsFormCtl.Fields("CtlMultiLine").Value = True Then
                             txt.MultiLine = True
                             txt.WordWrap = True
@@ -74,13 +74,13 @@ Partial Public Class frmMain
                     Case 1  'ComboBox
                         cbo = New ItemComboBox
                         DV.Items.Add(cbo)
-                        DirectCast(cbo, Item).Name = rsFormCtl.Fields("FieldName").Value
-                        DirectCast(cbo, Item).Label = rsFormCtl.Fields("Label").Value
-                        DirectCast(cbo, Item).Height = rsFormCtl.Fields("CtlHeight").Value
-                        DirectCast(cbo, Item).LabelForeColor = Color.FromArgb(rsFormCtl.Fields("LblForeColor").Value)
-                        DirectCast(cbo, Item).LabelBackColor = Color.FromArgb(rsFormCtl.Fields("LblBackColor").Value)
-                        DirectCast(cbo, Item).TextForeColor = Color.FromArgb(rsFormCtl.Fields("TextForeColor").Value)
-                        DirectCast(cbo, Item).TextBackColor = Color.FromArgb(rsFormCtl.Fields("TextBackColor").Value)
+                        cbo.Name = rsFormCtl.Fields("FieldName").Value
+                        cbo.Label = rsFormCtl.Fields("Label").Value
+                        cbo.Height = rsFormCtl.Fields("CtlHeight").Value
+                        cbo.LabelForeColor = Color.FromArgb(rsFormCtl.Fields("LblForeColor").Value)
+                        cbo.LabelBackColor = Color.FromArgb(rsFormCtl.Fields("LblBackColor").Value)
+                        cbo.TextForeColor = Color.FromArgb(rsFormCtl.Fields("TextForeColor").Value)
+                        cbo.TextBackColor = Color.FromArgb(rsFormCtl.Fields("TextBackColor").Value)
                         ' Only a non-empty CtlSQL is run. When both CtlSQL and CtlStringData are
                         ' set, query values are added first and CSV values after them.
                         If Len(rsFormCtl.Fields("CtlSQL").Value) <> 0 Then
@@ -92,26 +92,26 @@ Partial Public Class frmMain
                     Case 2  'CheckBox
                         chk = New ItemCheckBox
                         DV.Items.Add(chk)
-                        DirectCast(chk, Item).Name = rsFormCtl.Fields("FieldName").Value
-                        DirectCast(chk, Item).Label = rsFormCtl.Fields("Label").Value
+                        chk.Name = rsFormCtl.Fields("FieldName").Value
+                        chk.Label = rsFormCtl.Fields("Label").Value
                         chk.Text = rsFormCtl.Fields("CtlText").Value
                         chk.ThreeState = False
-                        DirectCast(chk, Item).Height = rsFormCtl.Fields("CtlHeight").Value
-                        DirectCast(chk, Item).LabelForeColor = Color.FromArgb(rsFormCtl.Fields("LblForeColor").Value)
-                        DirectCast(chk, Item).LabelBackColor = Color.FromArgb(rsFormCtl.Fields("LblBackColor").Value)
-                        DirectCast(chk, Item).TextForeColor = Color.FromArgb(rsFormCtl.Fields("TextForeColor").Value)
-                        DirectCast(chk, Item).TextBackColor = Color.FromArgb(rsFormCtl.Fields("TextBackColor").Value)
+                        chk.Height = rsFormCtl.Fields("CtlHeight").Value
+                        chk.LabelForeColor = Color.FromArgb(rsFormCtl.Fields("LblForeColor").Value)
+                        chk.LabelBackColor = Color.FromArgb(rsFormCtl.Fields("LblBackColor").Value)
+                        chk.TextForeColor = Color.FromArgb(rsFormCtl.Fields("TextForeColor").Value)
+                        chk.TextBackColor = Color.FromArgb(rsFormCtl.Fields("TextBackColor").Value)
                     Case 3  'Date
                         dt = New ItemDateTime
                         DV.Items.Add(dt)
                         dt.DateTimeStyle = RescoDateTimePickerStyle.Date
-                        DirectCast(dt, Item).Name = rsFormCtl.Fields("FieldName").Value
-                        DirectCast(dt, Item).Label = rsFormCtl.Fields("Label").Value
-                        DirectCast(dt, Item).Height = rsFormCtl.Fields("CtlHeight").Value
-                        DirectCast(dt, Item).LabelForeColor = Color.FromArgb(rsFormCtl.Fields("LblForeColor").Value)
-                        DirectCast(dt, Item).LabelBackColor = Color.FromArgb(rsFormCtl.Fields("LblBackColor").Value)
-                        DirectCast(dt, Item).TextForeColor = Color.FromArgb(rsFormCtl.Fields("TextForeColor").Value)
-                        DirectCast(dt, Item).TextBackColor = Color.FromArgb(rsFormCtl.Fields("TextBackColor").Value)
+                        dt.Name = rsFormCtl.Fields("FieldName").Value
+                        dt.Label = rsFormCtl.Fields("Label").Value
+                        dt.Height = rsFormCtl.Fields("CtlHeight").Value
+                        dt.LabelForeColor = Color.FromArgb(rsFormCtl.Fields("LblForeColor").Value)
+                        dt.LabelBackColor = Color.FromArgb(rsFormCtl.Fields("LblBackColor").Value)
+                        dt.TextForeColor = Color.FromArgb(rsFormCtl.Fields("TextForeColor").Value)
+                        dt.TextBackColor = Color.FromArgb(rsFormCtl.Fields("TextBackColor").Value)
                     Case 4  'Time
                         dc = New ItemDateTime
                         DV.Items.Add(dc)
@@ -171,7 +171,7 @@ Partial Public Class frmMain
         Catch ex As SystemException
             ' On a bad query the combo gets no query values and the scratch recordset is left
             ' unopened.
-            MsgBox("Your SQL Query have a sintax error and cannot be executed. Please go to Design Form to solve this problem.", 48, "Query Error")
+            MsgBox("Your SQL Query have a sintax error and cannot be executed. Please go to Design Form to solve this problem.", MsgBoxStyle.Exclamation, "Query Error")
             Exit Sub
         End Try
         Dim fld As FieldCollection
@@ -204,9 +204,7 @@ Partial Public Class frmMain
 
     Private Sub lstTables_ItemActivate(ByVal sender As Object, ByVal e As System.EventArgs) Handles lstTables.ItemActivate
         ' select one of tables
-        Dim a As String
         If lstTables.SelectedIndices.Count = 1 Then
-            a = "[" & lstTables.FocusedItem.Text & "]"
             gcTableName = lstTables.FocusedItem.Text
             ' With no stored form, NewForm runs first, then LoadForm reads the Forms and FormCtl
             ' rows.
@@ -226,7 +224,7 @@ Partial Public Class frmMain
             ' it again.
             MainMenu1.MenuItems(0).MenuItems(0).Enabled = False
         Else
-            MsgBox("You need to select a Table icon first, to proceed!", 64, "HandyDB .NET")
+            MsgBox("You need to select a Table icon first, to proceed!", MsgBoxStyle.Information, "HandyDB .NET")
         End If
 
     End Sub
@@ -252,13 +250,13 @@ Partial Public Class frmMain
                         ' An empty value or "False" unchecks the box. Any other text is passed as
                         ' the item Value.
                         If rsActiveTable.Fields(i).ToString = "" Or rsActiveTable.Fields(i).ToString = "False" Then
-                            DirectCast(DV.Items(i), Item).Value = False
+                            DV.Items(i).Value = False
                         Else
-                            DirectCast(DV.Items(i), Item).Value = rsActiveTable.Fields(i).ToString
+                            DV.Items(i).Value = rsActiveTable.Fields(i).ToString
                         End If
-                    Case "Resco.Controls.ItemComboBox", "Resco.Controls.ItemComboBox", "Resco.Controls.ItemDateTime", _
+                    Case "Resco.Controls.ItemComboBox", "Resco.Controls.ItemDateTime", _
                          "Resco.Controls.ItemTextBox", "Resco.Controls.ItemNumeric"
-                        DirectCast(DV.Items(i), Item).Text = rsActiveTable.Fields(i).ToString
+                        DV.Items(i).Text = rsActiveTable.Fields(i).ToString
                 End Select
             Next
         Catch eVR As Exception
@@ -345,7 +343,7 @@ Partial Public Class frmMain
             ' the same record after ViewRecords.
             rsActiveTable.AbsolutePosition = DataGrid.CurrentRowIndex + 1
             DataGrid.Select(DataGrid.CurrentRowIndex)
-            MsgBox("Current is the last record.", 64, "HandyDB .NET")
+            MsgBox("Current is the last record.", MsgBoxStyle.Information, "HandyDB .NET")
             Exit Sub
         End If
         ' From here on, errors are ignored for the rest of the method, including moving past the
@@ -368,7 +366,7 @@ Partial Public Class frmMain
             ' sei in first record
             rsActiveTable.MoveFirst()
             ViewRecords()
-            MsgBox("Current is the first record.", 64, "HandyDB .NET")
+            MsgBox("Current is the first record.", MsgBoxStyle.Information, "HandyDB .NET")
             Exit Sub
         End If
         On Error Resume Next

@@ -95,7 +95,6 @@ Partial Public Class frmMain
         Dim liCount As Integer
         Dim lcFinalSQL As String
         Dim lcFieldAttribil As String
-        Dim laChange As ListViewItem
         Dim lcConType As String
         Dim MiError As Exception
 
@@ -457,7 +456,6 @@ Partial Public Class frmMain
 
         Dim laDV As String
         Dim li_tel As Integer
-        Dim UltimoID As String
 
         'Try Saving the registry
         Try
@@ -495,7 +493,6 @@ Partial Public Class frmMain
             Exit Sub
         End Try
 
-        UltimoID = "Save new record"
         Me.DV.SelectedItem = Nothing
         Me.DisableEvents = True
 
@@ -531,7 +528,6 @@ Partial Public Class frmMain
     Private Sub UpdateRecord()
         'This function is use to update the current record given the data
         '     stored in the image screen
-        Dim Answer
         Dim laDV As String
         Dim liCount As Integer 'Count the Current Selected Item
 
@@ -603,8 +599,6 @@ Partial Public Class frmMain
         'Remember that this system work with data navigator so your code as well as you
         'method to delete the record, must have in mind this situation
         If Me.rsActiveTable.Count = 0 Then Exit Sub
-        Dim ls_Book As String
-        ls_Book = Me.rsActiveTable.Bookmark
 
         'If NewRec, then the data in the screen is new written by the user
         'so, don't need to be saved.

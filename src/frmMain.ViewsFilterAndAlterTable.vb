@@ -175,7 +175,7 @@ Partial Public Class frmMain
     Private Sub btnQuery_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnQuery.Click
         Dim sSQL As String
         If (cboFields.SelectedIndex = -1 Or cboOperator.SelectedIndex = -1 Or txtText.Text = "") Then
-            MsgBox("Sorry, you need to compose the query to proceed.", 16, "Invalid Query")
+            MsgBox("Sorry, you need to compose the query to proceed.", MsgBoxStyle.Critical, "Invalid Query")
             Exit Sub
         End If
         'Check the current table that is selected and read all record from table
@@ -212,7 +212,7 @@ Partial Public Class frmMain
                 ShowAllRecords()
             End If
         Catch ex As Exception
-            MsgBox(ex.Message & "- Error executing query.", 64, "Query")
+            MsgBox(ex.Message & "- Error executing query.", MsgBoxStyle.Information, "Query")
 
             QueryError()
         End Try
@@ -397,21 +397,18 @@ Partial Public Class frmMain
     End Sub
 
     Private Sub mnuRenameTable_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuRenameTable.Click
-        Dim sSQL As String
         ' Exactly one table must be selected, because the later steps read that one item.
         If Me.lstTables.SelectedIndices.Count <> 1 Then
-            MsgBox("Please select first a Table icon.", 64, "Alter Table")
+            MsgBox("Please select first a Table icon.", MsgBoxStyle.Information, "Alter Table")
             Exit Sub
         End If
-        gcTableName = lstTables.FocusedItem.Text
-        sSQL = "[" & lstTables.FocusedItem.Text & "]"
         gcTableName = lstTables.FocusedItem.Text
         'disable editing of SYSTEM tables and notify
         Select Case gcTableName
             ' System tables are recognised only by these exact names and cannot be altered.
             Case "MSysIndexes", "MSysProcs", "MSysFields", "MSysTables", "FFFControls"
                 'System table do not alter
-                MsgBox("This is a System Table and is for view purpose only. Cannot be altered.", 64, "System Table")
+                MsgBox("This is a System Table and is for view purpose only. Cannot be altered.", MsgBoxStyle.Information, "System Table")
                 Exit Sub
         End Select
         ' The first main menu entry stays disabled while the alter panel is open.
@@ -434,20 +431,17 @@ Partial Public Class frmMain
     End Sub
 
     Private Sub mnuRenameField_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuRenameField.Click
-        Dim sSQL As String
         If Me.lstTables.SelectedIndices.Count <> 1 Then
-            MsgBox("Please select first a Table icon.", 64, "Alter Table")
+            MsgBox("Please select first a Table icon.", MsgBoxStyle.Information, "Alter Table")
             Exit Sub
         End If
 
-        gcTableName = lstTables.FocusedItem.Text
-        sSQL = "[" & lstTables.FocusedItem.Text & "]"
         gcTableName = lstTables.FocusedItem.Text
         'disable editing of SYSTEM tables and notify
         Select Case gcTableName
             Case "MSysIndexes", "MSysProcs", "MSysFields", "MSysTables", "FFFControls"
                 'System table do not alter
-                MsgBox("This is a System Table and is for view purpose only. Cannot be altered.", 64, "System Table")
+                MsgBox("This is a System Table and is for view purpose only. Cannot be altered.", MsgBoxStyle.Information, "System Table")
                 Exit Sub
         End Select
         MainMenu1.MenuItems(0).MenuItems(0).Enabled = False
@@ -476,19 +470,16 @@ Partial Public Class frmMain
     End Sub
 
     Private Sub mnuAddField_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuAddField.Click
-        Dim sSQL As String
         If Me.lstTables.SelectedIndices.Count <> 1 Then
-            MsgBox("Please select first a Table icon.", 64, "Alter Table")
+            MsgBox("Please select first a Table icon.", MsgBoxStyle.Information, "Alter Table")
             Exit Sub
         End If
-        gcTableName = lstTables.FocusedItem.Text
-        sSQL = "[" & lstTables.FocusedItem.Text & "]"
         gcTableName = lstTables.FocusedItem.Text
         'disable editing of SYSTEM tables and notify
         Select Case gcTableName
             Case "MSysIndexes", "MSysProcs", "MSysFields", "MSysTables", "FFFControls"
                 'System table do not alter
-                MsgBox("This is a System Table and is for view purpose only. Cannot be altered.", 64, "System Table")
+                MsgBox("This is a System Table and is for view purpose only. Cannot be altered.", MsgBoxStyle.Information, "System Table")
                 Exit Sub
         End Select
         MainMenu1.MenuItems(0).MenuItems(0).Enabled = False
@@ -511,19 +502,16 @@ Partial Public Class frmMain
     End Sub
 
     Private Sub mnuDropField_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuDropField.Click
-        Dim sSQL As String
         If Me.lstTables.SelectedIndices.Count <> 1 Then
-            MsgBox("Please select first a Table icon.", 64, "Alter Table")
+            MsgBox("Please select first a Table icon.", MsgBoxStyle.Information, "Alter Table")
             Exit Sub
         End If
-        gcTableName = lstTables.FocusedItem.Text
-        sSQL = "[" & lstTables.FocusedItem.Text & "]"
         gcTableName = lstTables.FocusedItem.Text
         'disable editing of SYSTEM tables and notify
         Select Case gcTableName
             Case "MSysIndexes", "MSysProcs", "MSysFields", "MSysTables", "FFFControls"
                 'System table do not alter
-                MsgBox("This is a System Table and is for view purpose only. Cannot be altered.", 64, "System Table")
+                MsgBox("This is a System Table and is for view purpose only. Cannot be altered.", MsgBoxStyle.Information, "System Table")
                 Exit Sub
         End Select
         MainMenu1.MenuItems(0).MenuItems(0).Enabled = False
@@ -540,32 +528,32 @@ Partial Public Class frmMain
 
     End Sub
     Private Sub AlterTableRemoveField()
-        Dim A As String
-        Dim B As Object
+        Dim sSQL As String
+        Dim Answer As Object
         Dim cnConnection As Connection
         If Me.ListView1.SelectedIndices.Count = 0 Then
-            MsgBox("No item has been selected.", 64, "No selection")
+            MsgBox("No item has been selected.", MsgBoxStyle.Information, "No selection")
             Exit Sub
         End If
-        ' Style 4 shows Yes and No buttons, and only No stops the drop.
-        B = MsgBox("This action delete the field.", 4, "Delete selection")
-        If B = vbNo Then
+        ' Only No stops the drop.
+        Answer = MsgBox("This action delete the field.", MsgBoxStyle.YesNo, "Delete selection")
+        If Answer = vbNo Then
             Exit Sub
         End If
         ' The field name comes from the first selected list entry.
-        A = "ALTER TABLE [" & gcTableName & "] DROP [" & ListView1.Items(ListView1.SelectedIndices(0)).Text.Replace("]", "]]") & "]"
+        sSQL = "ALTER TABLE [" & gcTableName & "] DROP [" & ListView1.Items(ListView1.SelectedIndices(0)).Text.Replace("]", "]]") & "]"
 
         cnConnection = New Connection
         Try
             ' A separate connection is opened on the gcDBName path for the schema change.
             cnConnection.Open(gcDBName)
-            cnConnection.ExecuteNonQuery(A)
+            cnConnection.ExecuteNonQuery(sSQL)
             ' The list entry goes only once the field is dropped.
             ListView1.Items.RemoveAt(ListView1.SelectedIndices(0))
         Catch ex As Exception
             ' The failing statement is shown before the error message.
-            MsgBox(A)
-            MsgBox(ex.Message, 16, "Error removing field")
+            MsgBox(sSQL)
+            MsgBox(ex.Message, MsgBoxStyle.Critical, "Error removing field")
         Finally
             cnConnection.Close()
             cnConnection.Dispose()
@@ -603,9 +591,9 @@ Partial Public Class frmMain
     End Sub
 
     Private Sub btnRenameTable_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnRenameTable.Click
-        Dim A As String
-        Dim B As Connection
-        Dim LI As Integer
+        Dim sSQL As String
+        Dim cnConnection As Connection
+        Dim liIndex As Integer
         If Me.txtNewTableName.Text = "" Then
             MessageBox.Show("You need to Enter the new table name to proceed!", "Rename Table", MessageBoxButtons.OK, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button1)
             txtNewTableName.Focus()
@@ -625,25 +613,25 @@ Partial Public Class frmMain
             End Select
         End If
 
-        B = New Connection
-        A = "ALTER TABLE [" & gcTableName & "] TO [" & txtNewTableName.Text & "]"
+        cnConnection = New Connection
+        sSQL = "ALTER TABLE [" & gcTableName & "] TO [" & txtNewTableName.Text & "]"
         Try
-            B.Open(gcDBName)
-            B.ExecuteNonQuery(A)
+            cnConnection.Open(gcDBName)
+            cnConnection.ExecuteNonQuery(sSQL)
         Catch ex As Exception
-            MsgBox(ex.Message, 16, "Rename Table")
+            MsgBox(ex.Message, MsgBoxStyle.Critical, "Rename Table")
             Exit Sub
         Finally
-            B.Close()
-            B.Dispose()
+            cnConnection.Close()
+            cnConnection.Dispose()
         End Try
         ' gcTableName takes the new name only after the ALTER has run.
         gcTableName = txtNewTableName.Text
         txtTableName.Text = ""
         ' The single selection checked in mnuRenameTable_Click is the list entry that gets
         ' renamed.
-        LI = lstTables.SelectedIndices(0)
-        lstTables.Items(LI).Text = gcTableName
+        liIndex = lstTables.SelectedIndices(0)
+        lstTables.Items(liIndex).Text = gcTableName
         FraalterTable.Visible = False
     End Sub
 End Class
