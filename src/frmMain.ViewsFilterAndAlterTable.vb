@@ -633,5 +633,6 @@ Partial Public Class frmMain
         liIndex = lstTables.SelectedIndices(0)
         lstTables.Items(liIndex).Text = gcTableName
         FraalterTable.Visible = False
+        MainMenu1.MenuItems(0).MenuItems(0).Enabled = True
     End Sub
 End Class

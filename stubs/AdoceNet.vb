@@ -349,7 +349,8 @@ Namespace InTheHand.AdoceNet
 
         ''' <summary>
         ''' Empties the rows. The same DataTable is kept when the columns stay the same, so that a
-        ''' grid bound to this recordset shows what a new Open of it reads.
+        ''' grid bound to this recordset shows what a new Open of it reads. Such a grid is moved to
+        ''' the first row first, so that no current row of it lies past the rows read.
         ''' </summary>
         Private Sub ClearRows()
             rowids.Clear()
@@ -358,6 +359,7 @@ Namespace InTheHand.AdoceNet
                 same = same AndAlso table.Columns(i).Caption = Names(i)
             Next
             If same Then
+                If follower IsNot Nothing Then follower.Position = 0
                 table.Rows.Clear()
                 Return
             End If

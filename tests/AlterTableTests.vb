@@ -98,6 +98,7 @@ Public Class AlterTableTests
             Assert.Equal({"Persons"}, User.Names(form.lstTables))
             Assert.Equal(0, StoredForms(path, "People"))
             Assert.Equal("Ann", User.Rows(path, "SELECT Name FROM Persons").Single()(0))
+            Assert.True(form.MainMenu1.MenuItems(0).MenuItems(0).Enabled)
 
             app.Click(form.mnuRenameField)
             app.Click(form.PictureBox1)

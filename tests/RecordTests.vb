@@ -199,8 +199,9 @@ Public Class RecordTests
     <Fact>
     Public Sub FilterShowsMatchingRecords()
         Using app As New User()
-            OpenPeople(app, "Ann", "Bob", "Cid")
+            Dim path = OpenPeople(app, "Ann", "Bob", "Cid", "Dan", "Eve")
             Dim form = app.Form
+            app.Click(form.PictureBox18)
             app.Click(form.PictureBox13)
             Assert.True(form.FraQuery.Visible)
             Assert.Equal("People", form.lblTableName.Text)
@@ -211,10 +212,18 @@ Public Class RecordTests
             Assert.Contains("1 - Records match your Query.", app.Messages)
             Assert.Equal(1, form.BindingContext(form.DataGrid.DataSource).Count)
             Assert.Equal("Bob,20,1", Shown(app))
+            Assert.Equal(0, form.DataGrid.CurrentRowIndex)
+            Assert.NotEqual(0, form.DataGrid.VisibleRowCount)
             Assert.False(form.FraQuery.Visible)
             app.Click(form.PictureBox13)
             form.btnShowAll.PerformClick()
-            Assert.Equal(3, form.rsActiveTable.Count)
+            app.Click(form.btnCancelQuery)
+            Assert.Equal(5, form.rsActiveTable.Count)
+            app.Click(form.PictureBox18)
+            Assert.Equal(4, form.DataGrid.CurrentRowIndex)
+            app.Answer(DialogResult.Yes)
+            app.Click(form.PictureBox10)
+            Assert.Equal({"Ann", "Bob", "Cid", "Dan"}, User.Rows(path, "SELECT Name FROM People").Select(Function(row) row(0)).ToArray())
         End Using
     End Sub
 
