@@ -472,7 +472,8 @@ Namespace InTheHand.AdoceNet
         ''' <summary>
         ''' Deletes the current row from the file and from the recordset. The cursor stays in its
         ''' place, so that MoveNext goes on to the row after it; a bound recordset's binding puts it
-        ''' there at once.
+        ''' there at once. A binding on the last row first moves to the row before it, so that no
+        ''' current row of a bound grid lies past the rows left.
         ''' </summary>
         Public Sub Delete()
             CheckUpdatable()
@@ -488,6 +489,7 @@ Namespace InTheHand.AdoceNet
             End Using
             rowids.Remove(row)
             gap = True
+            If follower IsNot Nothing AndAlso follower.Position = follower.Count - 1 Then follower.Position -= 1
             table.Rows.Remove(row)
         End Sub
 
